@@ -89,8 +89,15 @@ Public Class Form1
     End Function
 
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Timer1.Tick
-        ' Pressure goes out in hundredths of a bar, so 2.5 is sent as "81PS,250,PRS".
-        Sendmymessage("81PS," & Convert.ToString(CDbl(txtPressure.Text) * 100) & ",PRS", txtIP.Text)
-        Threading.Thread.Sleep(1000)
+        ' The timer waits while an error box is open, so boxes don't pile up and the next tick
+        ' comes 2 s after the box closes.
+        Timer1.Stop()
+        Try
+            ' Pressure goes out in hundredths of a bar, so 2.5 is sent as "81PS,250,PRS".
+            Sendmymessage("81PS," & Convert.ToString(CDbl(txtPressure.Text) * 100) & ",PRS", txtIP.Text)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error")
+        End Try
+        If Button1.Text = "Stop Sending" Then Timer1.Start()
     End Sub
 End Class

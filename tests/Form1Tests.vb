@@ -32,6 +32,7 @@ Public Class Form1Tests
                 box.Close()
             End If
         Next
+        boxCloser.Interval = 100
     End Sub
 
     ' Clicks Start Sending with the socket bound on a free port, then points the port field at the listener.
@@ -67,11 +68,14 @@ Public Class Form1Tests
     <Fact>
     Public Sub StartSendsThePressureFrameOnEachTick()
         form.Controls("txtPressure").Text = "2.5"
+        Dim watch As Stopwatch = Stopwatch.StartNew()
         StartSending()
         Assert.Equal("Stop Sending", form.Controls("Button1").Text)
         Dim expected As New List(Of Byte)(Encoding.ASCII.GetBytes("81PS,250,PRS"))
         expected.AddRange({&HF0, &H23})
         Assert.Equal(expected.ToArray(), Receive(5))
+        ' The tick comes after 2 s and hands the window back at once.
+        Assert.InRange(watch.ElapsedMilliseconds, 0, 2500)
         Assert.Empty(boxes)
     End Sub
 
@@ -81,6 +85,16 @@ Public Class Form1Tests
         CType(form.Controls("Button1"), Button).PerformClick()
         Assert.Equal({"Error"}, boxes)
         Assert.Equal("Start Sending", form.Controls("Button1").Text)
+    End Sub
+
+    <Fact>
+    Public Sub APressureThatIsNoNumberShowsOneErrorAtATime()
+        ' The first box stays open past the next tick; the next ones close within 100 ms.
+        boxCloser.Interval = 4500
+        StartSending()
+        form.Controls("txtPressure").Text = "x"
+        Assert.Null(Receive(5))
+        Assert.Equal({"Error"}, boxes)
     End Sub
 
     <Fact>
