@@ -65,10 +65,10 @@ Public Class Form1
             Dim data As Byte() = System.Text.ASCIIEncoding.Default.GetBytes(datatosend)
             ' The checksum is the sum of the ASCII bytes modulo 256, passed through two hex
             ' digits; "AB" gives &H41+&H42 = &H83.
-            Dim chkCksum As Byte = Convert.ToByte(CalculateChecksum(datatosend), 16)
+            Dim checksum As Byte = Convert.ToByte(CalculateChecksum(datatosend), 16)
             ' The frame is the text, then one checksum byte, then CMD_FLAG as the last byte.
             Array.Resize(data, data.Length + 2)
-            data(data.Length - 2) = chkCksum
+            data(data.Length - 2) = checksum
             data(data.Length - 1) = CMD_FLAG
             udpClient.Send(data, data.Length, IPtosend, port)
         Catch ex As Exception
@@ -80,8 +80,8 @@ Public Class Form1
     Private Function CalculateChecksum(ByVal dataToCalculate As String) As String
         Dim byteToCalculate() As Byte = ASCIIEncoding.ASCII.GetBytes(dataToCalculate)
         Dim checksum As Integer = 0
-        For Each stream As Byte In byteToCalculate
-            checksum += stream
+        For Each dataByte As Byte In byteToCalculate
+            checksum += dataByte
         Next
 
         checksum = checksum And &HFF
