@@ -62,7 +62,7 @@ Public Class Form1
             ' The port is reread on every send, so edits change the destination while sending, but
             ' the local port bound at start stays.
             port = CInt(txtPort.Text)
-            Dim data As Byte() = System.Text.ASCIIEncoding.Default.GetBytes(datatosend)
+            Dim data As Byte() = Encoding.Default.GetBytes(datatosend)
             ' The checksum is the sum of the ASCII bytes modulo 256, passed through two hex
             ' digits; "AB" gives &H41+&H42 = &H83.
             Dim checksum As Byte = Convert.ToByte(CalculateChecksum(datatosend), 16)
